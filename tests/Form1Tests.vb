@@ -5,6 +5,28 @@ Imports Xunit
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 Public Class Form1Tests
+    ' Shows a Form1 and runs act on it, while a timer presses the AcceptButton (or CancelButton)
+    ' of every other form that opens: the file dialogs and message boxes.
+    Private Shared Sub OnShownForm(accept As Boolean, act As Action(Of Form1))
+        Using form As New Form1(), timer As New Timer With {.Interval = 100}
+            AddHandler timer.Tick,
+                Sub()
+                    For Each other As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) f IsNot form).ToList()
+                        If accept Then other.AcceptButton.PerformClick() Else other.CancelButton.PerformClick()
+                    Next
+                End Sub
+            form.Show()
+            timer.Start()
+            act(form)
+        End Using
+    End Sub
+
+    Private Shared Function TempFile(extension As String, ParamArray lines As String()) As String
+        Dim path As String = IO.Path.ChangeExtension(IO.Path.GetTempFileName(), extension)
+        File.WriteAllLines(path, lines)
+        Return path
+    End Function
+
     <Fact>
     Public Sub EntryPointRunsForm1WithItsIconAndBanner()
         Dim visible As Boolean, icon As Drawing.Icon = Nothing, banner As Drawing.Image = Nothing
@@ -23,5 +45,63 @@ Public Class Form1Tests
         Assert.True(visible)
         Assert.NotNull(icon)
         Assert.NotNull(banner)
+    End Sub
+
+    <Theory>
+    <InlineData(True)>
+    <InlineData(False)>
+    Public Sub SelectButtonsPutTheAcceptedFileIntoTheirBox(accept As Boolean)
+        Dim plg As String = TempFile(".plg"), situation As String = TempFile(".txt")
+        OnShownForm(accept,
+            Sub(form)
+                form.txtPlanGFile.Text = "before"
+                form.txtSituationFile.Text = "before"
+                form.OpenPLG.FileName = plg
+                form.OpenTXT.FileName = situation
+                form.BtnOpenPLG.PerformClick()
+                form.BtnVS.PerformClick()
+                Assert.Equal(If(accept, plg, "before"), form.txtPlanGFile.Text)
+                Assert.Equal(If(accept, situation, "before"), form.txtSituationFile.Text)
+            End Sub)
+    End Sub
+
+    ' Converts a plan of two three-field stations and one that isn't into the given situation
+    ' file, and returns the stations that the window lists.
+    Private Shared Function Convert(situation As String) As String()
+        Dim plg As String = TempFile(".plg",
+            "<Plan><Stations>",
+            "<Station>A" & vbTab & "10.5" & vbTab & "48.2</Station>",
+            "<Station>B" & vbTab & "11.0" & vbTab & "47.9</Station>",
+            "<Station>Note</Station>",
+            "</Stations></Plan>")
+        Dim listed As String() = Nothing
+        OnShownForm(True,
+            Sub(form)
+                form.txtPlanGFile.Text = plg
+                form.txtSituationFile.Text = situation
+                form.BtnConvert.PerformClick()
+                listed = form.TextBox1.Lines
+            End Sub)
+        Return listed
+    End Function
+
+    Private Shared ReadOnly Stations As String() =
+        {"A" & vbTab & "10.5" & vbTab & "48.2", "B" & vbTab & "11.0" & vbTab & "47.9", "Note"}
+
+    <Fact>
+    Public Sub ConvertInsertsWaypointsAfterVehicleOwnAndListsStations()
+        Dim situation As String = TempFile(".txt", "[situation]", "1.0  2.0  [vehicle_own]", "end")
+        Assert.Equal(Stations, Convert(situation))
+        Dim first As String = "48.2  10.5  0.100000  [vehicle_waypoint]"
+        Dim second As String = "47.9  11.0  0.100000  [vehicle_waypoint]"
+        Assert.Equal({"[situation]", "1.0  2.0  [vehicle_own]", first, second, "end", first, second},
+                     File.ReadAllLines(situation))
+    End Sub
+
+    <Fact>
+    Public Sub ConvertLeavesSituationWithoutVehicleOwnUnchanged()
+        Dim situation As String = TempFile(".txt", "[situation]", "end")
+        Assert.Equal(Stations, Convert(situation))
+        Assert.Equal({"[situation]", "end"}, File.ReadAllLines(situation))
     End Sub
 End Class
