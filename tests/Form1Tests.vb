@@ -65,15 +65,14 @@ Public Class Form1Tests
             End Sub)
     End Sub
 
-    ' Converts a plan of two three-field stations and one that isn't into the given situation
-    ' file, and returns the stations that the window lists.
+    Private Shared ReadOnly Stations As String() =
+        {"A" & vbTab & "10.5" & vbTab & "48.2", "B" & vbTab & "11.0" & vbTab & "47.9", "Note"}
+
+    ' Converts a plan of the stations above, two of three fields and one that isn't, into the
+    ' given situation file, and returns the stations that the window lists.
     Private Shared Function Convert(situation As String) As String()
         Dim plg As String = TempFile(".plg",
-            "<Plan><Stations>",
-            "<Station>A" & vbTab & "10.5" & vbTab & "48.2</Station>",
-            "<Station>B" & vbTab & "11.0" & vbTab & "47.9</Station>",
-            "<Station>Note</Station>",
-            "</Stations></Plan>")
+            "<Plan><Stations>" & String.Concat(Stations.Select(Function(station) $"<Station>{station}</Station>")) & "</Stations></Plan>")
         Dim listed As String() = Nothing
         OnShownForm(True,
             Sub(form)
@@ -84,9 +83,6 @@ Public Class Form1Tests
             End Sub)
         Return listed
     End Function
-
-    Private Shared ReadOnly Stations As String() =
-        {"A" & vbTab & "10.5" & vbTab & "48.2", "B" & vbTab & "11.0" & vbTab & "47.9", "Note"}
 
     <Fact>
     Public Sub ConvertInsertsWaypointsAfterVehicleOwnAndListsStations()
