@@ -77,7 +77,7 @@ Partial Class Form1
         '
         'OpenTXT
         '
-        Me.OpenTXT.DefaultExt = "plg"
+        Me.OpenTXT.DefaultExt = "txt"
         Me.OpenTXT.Filter = "VS Situation files (*.txt)|*.txt"
         Me.OpenTXT.InitialDirectory = ".."
         Me.OpenTXT.Title = "Open VS Situation"

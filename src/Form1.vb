@@ -2,42 +2,43 @@ Imports System.IO
 Imports System.Xml
 Public Class Form1
     Private Sub BtnConvert_Click(sender As Object, e As EventArgs) Handles BtnConvert.Click
-        ' Read the Plan-G file
-        Dim fileName As String = txtPlanGFile.Text
+        Try
+            ' Read the Plan-G file
+            Dim fileName As String = txtPlanGFile.Text
 
-        ' Read the Situation file
-        Dim situationFile As String = txtSituationFile.Text
+            ' Read the Situation file
+            Dim situationFile As String = txtSituationFile.Text
 
 
-        ' Extract stations from Plan-G
-        Dim stations As List(Of String) = ExtractStationsFromPlanG(fileName)
+            ' Extract stations from Plan-G
+            Dim stations As List(Of String) = ExtractStationsFromPlanG(fileName)
 
-        ' Read the Situation file
-        Dim situationData As List(Of String) = ReadSituationFile(situationFile)
+            ' Read the Situation file
+            Dim situationData As List(Of String) = ReadSituationFile(situationFile)
 
-        ' Remove existing vehicle waypoints from Situation file
-        situationData = RemoveVehicleWaypoints(situationData)
+            ' Remove existing vehicle waypoints from Situation file
+            situationData = RemoveVehicleWaypoints(situationData)
 
-        ' Convert stations to vehicle waypoints
-        Dim vehicleWaypoints As List(Of String) = ConvertStationsToVehicleWaypoints(stations)
+            ' Convert stations to vehicle waypoints
+            Dim vehicleWaypoints As List(Of String) = ConvertStationsToVehicleWaypoints(stations)
 
-        ' Add vehicle waypoints to the Situation data
-        situationData.AddRange(vehicleWaypoints)
+            ' Write the updated Situation file
+            WriteSituationFile(situationFile, situationData, stations)
 
-        ' Write the updated Situation file
-        WriteSituationFile(situationFile, situationData, stations)
+            ' Display the converted waypoints
+            DisplayStations(stations)
 
-        ' Display the converted waypoints
-        DisplayStations(stations)
-
-        MessageBox.Show("Conversion completed successfully.")
+            MessageBox.Show("Conversion completed successfully.")
+        Catch ex As Exception
+            ' A missing file, invalid XML or a situation file without [vehicle_own] ends here.
+            MessageBox.Show("Conversion failed. " & ex.Message)
+        End Try
     End Sub
     Private Function ExtractStationsFromPlanG(file As String) As List(Of String)
         Dim stations As List(Of String) = New List(Of String)()
 
         ' Load Plan-G file as XmlDocument
         Dim xmlDoc As XmlDocument = New XmlDocument()
-        ' A missing file or invalid XML throws out of the click handler.
         xmlDoc.Load(file)
 
         ' Find all Station elements
@@ -68,7 +69,7 @@ Public Class Form1
     End Function
     Private Function RemoveVehicleWaypoints(situationData As List(Of String)) As List(Of String)
         ' Remove existing vehicle waypoints from Situation file
-        situationData.RemoveAll(Function(line) line.Trim().StartsWith("[vehicle waypoint]"))
+        situationData.RemoveAll(Function(line) line.Trim().EndsWith("[vehicle_waypoint]"))
 
         Return situationData
     End Function
@@ -115,12 +116,10 @@ Public Class Form1
             End If
         Next
 
-        ' If [vehicle_own] line not found, show an error and exit
+        ' If [vehicle_own] line not found, fail without writing
         If (vehicleOwnLineIndex = -1) Then
-            ' Returns without writing, so the file stays unchanged. The caller still lists the
-            ' stations and reports success.
-            MessageBox.Show("Invalid situation file format. Unable to insert [vehicle waypoint] lines.")
-            Return
+            ' The file stays unchanged, and the caller shows the error instead of success.
+            Throw New InvalidDataException("Invalid situation file format. Unable to insert [vehicle waypoint] lines.")
         End If
 
         ' Create a new list with the inserted vehicle waypoints

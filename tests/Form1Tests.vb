@@ -85,19 +85,26 @@ Public Class Form1Tests
     End Function
 
     <Fact>
-    Public Sub ConvertInsertsWaypointsAfterVehicleOwnAndListsStations()
-        Dim situation As String = TempFile(".txt", "[situation]", "1.0  2.0  [vehicle_own]", "end")
+    Public Sub ConvertReplacesOldWaypointsAfterVehicleOwnOnceAndListsStations()
+        Dim situation As String = TempFile(".txt", "[situation]", "1.0  2.0  [vehicle_own]", "1.0  1.0  0.100000  [vehicle_waypoint]", "end")
         Assert.Equal(Stations, Convert(situation))
         Dim first As String = "48.2  10.5  0.100000  [vehicle_waypoint]"
         Dim second As String = "47.9  11.0  0.100000  [vehicle_waypoint]"
-        Assert.Equal({"[situation]", "1.0  2.0  [vehicle_own]", first, second, "end", first, second},
+        Assert.Equal({"[situation]", "1.0  2.0  [vehicle_own]", first, second, "end"},
                      File.ReadAllLines(situation))
     End Sub
 
     <Fact>
     Public Sub ConvertLeavesSituationWithoutVehicleOwnUnchanged()
         Dim situation As String = TempFile(".txt", "[situation]", "end")
-        Assert.Equal(Stations, Convert(situation))
+        Assert.Empty(Convert(situation))
         Assert.Equal({"[situation]", "end"}, File.ReadAllLines(situation))
+    End Sub
+
+    <Fact>
+    Public Sub ConvertWithMissingSituationFileFailsWithoutCrashing()
+        Dim situation As String = IO.Path.ChangeExtension(IO.Path.GetTempFileName(), ".missing.txt")
+        Assert.Empty(Convert(situation))
+        Assert.False(File.Exists(situation))
     End Sub
 End Class
