@@ -19,9 +19,6 @@ Public Class Form1
             ' Remove existing vehicle waypoints from Situation file
             situationData = RemoveVehicleWaypoints(situationData)
 
-            ' Convert stations to vehicle waypoints
-            Dim vehicleWaypoints As List(Of String) = ConvertStationsToVehicleWaypoints(stations)
-
             ' Write the updated Situation file
             WriteSituationFile(situationFile, situationData, stations)
 
