@@ -54,11 +54,12 @@ Public Class Form1
 
         ' Read Situation file line by line
         Using reader As StreamReader = New StreamReader(file)
-            Dim line As String
+            Dim line As String = reader.ReadLine()
 
             ' The loop stops when ReadLine returns Nothing at end of file.
-            While (InlineAssignHelper(line, reader.ReadLine())) IsNot Nothing
+            While line IsNot Nothing
                 situationData.Add(line)
+                line = reader.ReadLine()
             End While
         End Using
 
@@ -153,11 +154,6 @@ Public Class Form1
         ' Write the updated Situation data to the file
         System.IO.File.WriteAllLines(file, updatedSituationData.ToArray())
     End Sub
-
-    Private Shared Function InlineAssignHelper(Of T)(ByRef target As T, value As T) As T
-        target = value
-        Return value
-    End Function
 
     Private Sub BtnOpenPLG_Click(sender As Object, e As EventArgs) Handles BtnOpenPLG.Click
         Dim OpenTheDialogPLG = OpenPLG.ShowDialog()
